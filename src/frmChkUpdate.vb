@@ -174,6 +174,12 @@ Public Class frmChkUpdate
 
 #Region "Functions for execution"
 
+    ' Under Mono a form that shows itself from its own Load event appears only when Load returns: show it at once
+    Public Shadows Sub Show()
+        Visible = False
+        Visible = True
+    End Sub
+
     Public Sub RunUpdate()
         Try
             If rbDownloadOnly.Checked Then
