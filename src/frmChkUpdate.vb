@@ -63,6 +63,7 @@ Public Class frmChkUpdate
             If IsAvailableOnly Then
                 File.WriteAllText(CurrentInstallDirectory & "\bravavexstat.dat", "TRUE")
                 Application.Exit()
+                Exit Sub
             End If
 
             lblUpdateNotes.Text &= "Description: " & LongDescr
@@ -167,6 +168,7 @@ Public Class frmChkUpdate
                 If NoPrompts And ShowDownload Then
                     RunUpdate()
                     Me.Dispose()
+                    Exit Sub
                 End If
                 Wizard1.NavigateNext()
         End Select

@@ -172,13 +172,12 @@ Public Class Wizard
         End Set
     End Property
 
-    ' Showing a page raises WizardPageChanged; a disposed wizard shows nothing more
+    ' Showing a page raises WizardPageChanged
     Public Property SelectedPage As WizardPage
         Get
             Return Selected
         End Get
         Set(ByVal value As WizardPage)
-            If IsDisposed Then Exit Property
             ShowPage(value)
             RaiseEvent WizardPageChanged(Me, New WizardPageChangeEventArgs)
         End Set

@@ -36,8 +36,9 @@ Public Class JobTests
     <Fact>
     Public Sub AvailableOnlyReportsInTheStatusFile()
         Using Site As New UpdateSite("2.0.0")
-            Ends(Start(Temp, Switches(Site, Dir, "1.2.0", "/availableonly")))
+            Ends(Start(Temp, Switches(Site, Dir, "1.2.0", "/availableonly", "/noprompts")))
             Assert.Equal("TRUE", File.ReadAllText(Path.Combine(Dir, "bravavexstat.dat")))
+            Assert.Empty(Directory.GetFiles(Temp))
             Ends(Start(Temp, Switches(Site, Dir, "2.0.0", "/availableonly")))
             Assert.Equal("FALSE", File.ReadAllText(Path.Combine(Dir, "bravavexstat.dat")))
         End Using
