@@ -6,11 +6,6 @@ Public Class frmChkUpdate
     ' Set up some form variables
     Private Sub frmChkUpdate_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        Dim f12 As Font
-        Dim f14 As Font
-        Dim f16 As Font
-        Dim f20 As Font
-
         If Command().Length = 0 Then
             MsgBox("TelmeTec Software Update must be called from an TelmeTec Software application.  Now exiting.", MsgBoxStyle.Critical, "Incorrect Implementation")
             Me.Dispose()
@@ -31,20 +26,16 @@ Public Class frmChkUpdate
         lblDownloadCompleteText.Text = Replace(lblDownloadCompleteText.Text, "[PGM]", CurrentProductName)
 
         If CurrentProductName.Length > 30 Then
-            f12 = New Font("Tahoma", 13)
-            lblIntroTitle.Font = f12
+            lblIntroTitle.Font = New Font("Tahoma", 13)
         End If
         If CurrentProductName.Length > 35 Then
-            f14 = New Font("Tahoma", 12.25!)
-            lblIntroTitle.Font = f14
+            lblIntroTitle.Font = New Font("Tahoma", 12.25!)
         End If
         If CurrentProductName.Length > 40 Then
-            f16 = New Font("Tahoma", 11)
-            lblIntroTitle.Font = f16
+            lblIntroTitle.Font = New Font("Tahoma", 11)
         End If
         If CurrentProductName.Length > 50 Then
-            f20 = New Font("Tahoma", 10)
-            lblIntroTitle.Font = f20
+            lblIntroTitle.Font = New Font("Tahoma", 10)
         End If
 
         ' Check for updates will find out if a new Update DI file is available or not.  
