@@ -11,8 +11,7 @@ Public Class frmChkUpdate
             Me.Dispose()
             Exit Sub
         Else
-            Dim JunkResult As Boolean = ParseCommandLine()
-            If Not JunkResult Then
+            If Not ParseCommandLine() Then
                 Me.Dispose()
                 Exit Sub
             End If
