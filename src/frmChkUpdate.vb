@@ -249,20 +249,18 @@ Public Class frmChkUpdate
                 ' The extreme method is to terminate the processes forcefully, this is reasonably safe unless the desktop app
                 ' is running a database engine that needs to commit changes.
 
-                Dim newUpdater As New Process
-
                 Debug.Print(Path.GetTempPath() & LatestFilename & " -s -f1""" & Path.GetTempPath & "setup.iss""")
                 If NoPrompts Then
-                    Dim EspStartInfo As New ProcessStartInfo
+                    Dim InstallerStartInfo As New ProcessStartInfo
                     ' If all processes are closed we are as close to safe as we are going to get without actually testing the dll integrated app
-                    With EspStartInfo
+                    With InstallerStartInfo
                         .FileName = Path.GetTempPath & LatestFilename
                         .Arguments = " -s -f1""" & Path.GetTempPath & "setup.iss"""
                     End With
-                    newUpdater = Process.Start(EspStartInfo)
+                    Process.Start(InstallerStartInfo)
                 Else
                     ' If all processes are closed we are as close to safe as we are going to get without actually testing the dll integrated app
-                    newUpdater = Process.Start(Path.GetTempPath & LatestFilename)
+                    Process.Start(Path.GetTempPath & LatestFilename)
                 End If
 
                 ' The following line deletes the bravavex.dat file, which is not needed after the update is installed.  We check for it's existence
@@ -290,8 +288,7 @@ ex.Message)
 
                 For Each exename In programs
                     If File.Exists(CurrentInstallDirectory & "\" & exename & ".exe") Then
-                        Dim p As Process
-                        p = Process.Start(CurrentInstallDirectory & "\" & exename & ".exe")
+                        Process.Start(CurrentInstallDirectory & "\" & exename & ".exe")
                     End If
                 Next
             Catch Except As Exception
